@@ -1,0 +1,19 @@
+#Region "Options"
+Option Explicit On 
+Option Strict On
+#End Region
+
+#Region "Imports"
+Imports System.ComponentModel
+#End Region
+
+Partial Public Class frmReader
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+
+#End Region
+
+
+End Class
