@@ -69,16 +69,15 @@ Public Class frmIset
 
     ''' <summary>
     ''' Each read is independent, so a missing file leaves only its own field as Nothing. The
-    ''' lower-case paths name the same files btnOK writes because Windows paths are
-    ''' case-insensitive.
+    ''' paths are the ones btnOK writes.
     ''' </summary>
     Private Sub refreshDefaults()
         '    read existing defaults cfg
-        Me.d_search = GetFile("c:\tallanix\AE\cfg\d_search.mapae")
-        Me.d_email = GetFile("c:\tallanix\AE\cfg\d_email.mapae")
-        Me.d_news = GetFile("c:\tallanix\AE\cfg\d_news.mapae")
-        Me.plugins_list = GetFile("c:\tallanix\AE\cfg\plugins\plugins_list.mapae")
-        Me.plugins_version = GetFile("c:\tallanix\AE\cfg\plugins\plugins_version.mapae")
+        Me.d_search = GetFile("C:\TALLANIX\AE\cfg\d_search.mapae")
+        Me.d_email = GetFile("C:\TALLANIX\AE\cfg\d_email.mapae")
+        Me.d_news = GetFile("C:\TALLANIX\AE\cfg\d_news.mapae")
+        Me.plugins_list = GetFile("C:\TALLANIX\AE\cfg\plugins\plugins_list.mapae")
+        Me.plugins_version = GetFile("C:\TALLANIX\AE\cfg\plugins\plugins_version.mapae")
     End Sub
 
     Private Sub frmIset_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

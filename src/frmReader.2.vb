@@ -12,6 +12,13 @@ Partial Public Class frmReader
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
 
 #End Region
 
