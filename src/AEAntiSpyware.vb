@@ -102,7 +102,8 @@ Public Class AEAntiSpyware
         Dim response As WebResponse = webReq.GetResponse()
         fs = response.GetResponseStream()
         Dim file As New StreamReader(fs, System.Text.Encoding.Default)
-        Return file.ReadToEnd 'write the information to the output stream.....
+        Request = file.ReadToEnd 'write the information to the output stream.....
+        response.Close()
     End Function
 
 End Class

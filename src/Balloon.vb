@@ -65,6 +65,15 @@ Public Class Balloon
         Dim result As Integer
         Dim ntfyIconT As System.Type = GetType(NotifyIcon)
 
+        ' Where NotifyIcon has no Win32 fields (Mono), the icon shows the balloon itself.
+        If ntfyIconT.GetField("id", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing Then
+            ntfyIcon.BalloonTipTitle = Title
+            ntfyIcon.BalloonTipText = Info
+            ntfyIcon.BalloonTipIcon = CType(Type, ToolTipIcon)
+            ntfyIcon.ShowBalloonTip(Timeout)
+            Exit Sub
+        End If
+
         'Get handle to the main window of this icon instance
         Dim niHwnd As IntPtr = CType(ntfyIconT.GetField("window", _
            Reflection.BindingFlags.Instance Or _

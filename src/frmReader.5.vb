@@ -84,12 +84,12 @@ Partial Public Class frmReader
             Dim PathLength As Int16
             Dim oFile As System.IO.FileInfo
             'get each folder
-            StrDirs = Directory.GetDirectories(Environment.GetFolderPath(System.Environment.SpecialFolder.Favorites))
+            StrDirs = Directory.GetDirectories(FolderPath(System.Environment.SpecialFolder.Favorites))
             For Each StrDir In StrDirs
                 t = New System.Windows.Forms.TreeNode
                 ' The last path segment is the folder name, e.g. "...\Favorites\Links" gives
                 ' "Links".
-                sp = Split(StrDir, "\", -1, CompareMethod.Text)
+                sp = Split(StrDir, Path.DirectorySeparatorChar, -1, CompareMethod.Text)
                 PathLength = UBound(sp)
                 t.ImageIndex = 18
                 t.SelectedImageIndex = 19
@@ -101,7 +101,7 @@ Partial Public Class frmReader
                 LoadSubFolders(t, StrDir)
             Next
             'get each file that is not an .ini file
-            StrDirs = Directory.GetFiles(Environment.GetFolderPath(System.Environment.SpecialFolder.Favorites))
+            StrDirs = Directory.GetFiles(FolderPath(System.Environment.SpecialFolder.Favorites))
             For Each StrDir In StrDirs
                 ' Files with ".ini" anywhere in the path are skipped. Every other file is read as
                 ' an Internet shortcut.
@@ -139,7 +139,7 @@ Partial Public Class frmReader
             StrDirs = Directory.GetDirectories(mPath)
             For Each StrDir In StrDirs
                 t = New System.Windows.Forms.TreeNode
-                sp = Split(StrDir, "\", -1, CompareMethod.Text)
+                sp = Split(StrDir, Path.DirectorySeparatorChar, -1, CompareMethod.Text)
                 PathLength = UBound(sp)
                 t.ImageIndex = 18
                 t.SelectedImageIndex = 19
@@ -279,7 +279,7 @@ Partial Public Class frmReader
         Dim bSpywareTracking As Boolean
         Dim StrDirs(), StrDir As String
 
-        StrDirs = Directory.GetFiles(Environment.GetFolderPath(System.Environment.SpecialFolder.Cookies))
+        StrDirs = Directory.GetFiles(FolderPath(System.Environment.SpecialFolder.Cookies))
         Dim t As System.Windows.Forms.TreeNode
         Dim sp() As String
         Dim PathLength As Int16
@@ -289,7 +289,7 @@ Partial Public Class frmReader
             ' KillCookie use for deleting.
             If InStr(StrDir, ".txt", CompareMethod.Text) Then
                 t = New System.Windows.Forms.TreeNode
-                sp = Split(StrDir, "\", -1, CompareMethod.Text)
+                sp = Split(StrDir, Path.DirectorySeparatorChar, -1, CompareMethod.Text)
                 PathLength = UBound(sp)
                 t.ImageIndex = 20
                 t.SelectedImageIndex = 20
@@ -394,7 +394,7 @@ Partial Public Class frmReader
 
                 Dim StrDirs(), StrDir As String
 
-                StrDirs = Directory.GetFiles(Environment.GetFolderPath(System.Environment.SpecialFolder.Cookies))
+                StrDirs = Directory.GetFiles(FolderPath(System.Environment.SpecialFolder.Cookies))
                 ' The first failed delete stops the loop, leaves the remaining files in place and
                 ' skips the success message.
                 For Each StrDir In StrDirs
@@ -443,7 +443,7 @@ Partial Public Class frmReader
                 Return "http://portal.vendor.example/AE/"
             Case "http://portal.vendor.example/AE/error/no_display.html"
                 Return "http://portal.vendor.example/AE/"
-            Case "C:\VendorApp\AE\cfg\no_display.html"
+            Case "C:\MAP IT\AE\cfg\no_display.html"
                 Return "http://portal.vendor.example/AE/"
             Case Else
                 ' The query string is removed, e.g. ".../AE/page.html?nav=ae" gives

@@ -187,9 +187,9 @@ Partial Public Class frmReader
                 If navigatingTo.IndexOf(Chr(34)) > -1 Then
                     ' Both quote forms are searched, and double quotes are checked first. A URL
                     ' that has both uses the double-quote branch.
-                    navigatingTo = navigatingTo.Substring(navigatingTo.IndexOf(Chr(34)), navigatingTo.IndexOf(Chr(34), navigatingTo.IndexOf(Chr(34))))
+                    navigatingTo = navigatingTo.Substring(navigatingTo.IndexOf(Chr(34)) + 1, navigatingTo.IndexOf(Chr(34), navigatingTo.IndexOf(Chr(34)) + 1) - navigatingTo.IndexOf(Chr(34)) - 1)
                 ElseIf navigatingTo.IndexOf("'") > -1 Then
-                    navigatingTo = navigatingTo.Substring(navigatingTo.IndexOf("'"), navigatingTo.IndexOf("'", navigatingTo.IndexOf("'")))
+                    navigatingTo = navigatingTo.Substring(navigatingTo.IndexOf("'") + 1, navigatingTo.IndexOf("'", navigatingTo.IndexOf("'") + 1) - navigatingTo.IndexOf("'") - 1)
                 End If
 
             Else
