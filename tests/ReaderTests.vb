@@ -1,0 +1,173 @@
+Public Class ReaderTests
+    Inherits Program
+
+    <Fact>
+    Public Sub StartArgument_OpensThatPageInTheBrowserPane()
+        Dim reader As frmReader = Open("http://portal.vendor.example/AE/news/")
+        Assert.Equal("http://portal.vendor.example/AE/news/", reader.brw.LocationURL)
+        Assert.True(reader.brw.Visible)
+        Assert.False(reader.lblDisplay.Visible)
+        Assert.Equal("AE News - Ayurveda Explorer", reader.Text)
+        Assert.Equal("Document transfer complete.", reader.sbStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OpenLink_ShowsThePortalHome()
+        Dim reader As frmReader = Open()
+        Assert.False(reader.brw.Visible)
+        Raise(reader.lblDisplay, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+        Assert.True(reader.brw.Visible)
+        Assert.False(reader.lblDisplay.Visible)
+        Assert.Equal("http://portal.vendor.example/AE/", reader.brw.LocationURL)
+    End Sub
+
+    <Fact>
+    Public Sub LeftToolbar_SearchEmailNews_OpenTheSavedSites_ElseThePortals()
+        Dim reader As frmReader = Open()
+        Click(reader.tlbLeftSearch)
+        Assert.Equal("http://portal.vendor.example/AE/search/", reader.brw.LocationURL)
+        Click(reader.tlbLeftEmail)
+        Assert.Equal("http://portal.vendor.example/AE/email/", reader.brw.LocationURL)
+        Click(reader.tlbLeftNews)
+        Assert.Equal("http://portal.vendor.example/AE/news/", reader.brw.LocationURL)
+
+        File.WriteAllText(SavedSearch, "http://www.vendor.example/links/")
+        File.WriteAllText(SavedEmail, "http://shop.vendor.example/")
+        File.WriteAllText(SavedNews, "http://products.vendor.example/")
+        Click(reader.tlbLeftSearch)
+        Assert.Equal("http://www.vendor.example/links/", reader.brw.LocationURL)
+        Click(reader.tlbLeftEmail)
+        Assert.Equal("http://shop.vendor.example/", reader.brw.LocationURL)
+        Click(reader.tlbLeftNews)
+        Assert.Equal("http://products.vendor.example/", reader.brw.LocationURL)
+    End Sub
+
+    <Fact>
+    Public Sub LeftToolbar_BackAndForward_MoveThroughTheHistory()
+        Dim reader As frmReader = Open("http://www.vendor.example/")
+        reader.brw.Navigate("http://shop.vendor.example/")
+        Click(reader.tlbLeftBack)
+        Assert.Equal("http://www.vendor.example/", reader.brw.LocationURL)
+        Assert.True(reader.tlbLeftBack.Pushed)
+        Click(reader.tlbLeftFoward)
+        Assert.Equal("http://shop.vendor.example/", reader.brw.LocationURL)
+    End Sub
+
+    <Fact>
+    Public Sub MissingPage_OpensTheErrorPage_ForTheContentServer()
+        Dim reader As frmReader = Open("http://portal.vendor.example/AE/missing.html")
+        Assert.Equal("http://ae.reader-host.example/AE/error/404.html?nav=ae", reader.brw.LocationURL)
+        Assert.Equal("404 Page Not Found - Ayurveda Explorer", reader.Text)
+        Assert.Equal("Document transfer complete.", reader.sbStatus.Text)
+        Assert.Contains("Main_Browser_Navigate_Error 404 http://portal.vendor.example/AE/missing.html", File.ReadAllText("C:\MAP IT\AE\cfg\log.mapae"))
+    End Sub
+
+    <Fact>
+    Public Sub BadUrl_GivesThePortalForErrorPages_CutsTheHeader_KeepsOthers()
+        Dim reader As New frmReader
+        Assert.Equal("http://portal.vendor.example/AE/", reader.badURL("http://portal.vendor.example/AE/error/404.html"))
+        Assert.Equal("http://portal.vendor.example/AE/", reader.badURL("C:\MAP IT\AE\cfg\no_display.html"))
+        Assert.Equal("http://ae.reader-host.example/AE/", reader.badURL("http://ae.reader-host.example/AE/?nav=ae"))
+        Assert.Equal("http://shop.vendor.example/", reader.badURL("http://shop.vendor.example/"))
+    End Sub
+
+    <Fact>
+    Public Sub Cookies_AListedSiteIsFlagged_AnUnlistedOneIsLeftAlone()
+        File.WriteAllText(Path.Combine(Cookies, "user@tracker.example[1].txt"), "id")
+        File.WriteAllText(Path.Combine(Cookies, "user@plain.example[1].txt"), "id")
+        Dim reader As frmReader = Open()
+        Assert.Equal(2, reader.tvCookies.Nodes(0).Nodes.Count)
+        Assert.Equal("remaove_all", Field(reader, "ntiAction"))
+        Assert.True(reader.ntiCookie.Visible)
+        Assert.Equal("Tracking Cookies Detected, Click here to Remove", reader.ntiCookie.BalloonTipTitle)
+        Assert.Contains("user@tracker.example[1]", reader.ntiCookie.BalloonTipText)
+        Assert.DoesNotContain("plain", reader.ntiCookie.BalloonTipText)
+    End Sub
+
+    <Fact>
+    Public Sub CookieTray_RemovesOnlyTheFlaggedCookies_AndClearsThem()
+        File.WriteAllText(Path.Combine(Cookies, "user@ads.example[1].txt"), "id")
+        File.WriteAllText(Path.Combine(Cookies, "user@plain.example[1].txt"), "id")
+        Dim reader As frmReader = Open()
+        Raise(reader.ntiCookie, "OnClick", EventArgs.Empty)
+        Assert.False(File.Exists(Path.Combine(Cookies, "user@ads.example[1].txt")))
+        Assert.True(File.Exists(Path.Combine(Cookies, "user@plain.example[1].txt")))
+        Assert.Equal("", String.Join("", CType(reader.mySpy.BadCookies, String())))
+        Assert.False(reader.ntiCookie.Visible)
+        Assert.Equal(1, reader.tvCookies.Nodes(0).Nodes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub TopToolbar_EachButtonOpensItsSite_AndShowsPushed()
+        Dim reader As frmReader = Open()
+        For i As Integer = 0 To 8
+            Click(reader.tlbTop.Buttons(i))
+            Assert.True(reader.tlbTop.Buttons(i).Pushed, reader.brw.LocationURL)
+            Assert.DoesNotContain("/AE/error/", reader.brw.LocationURL)
+        Next
+        Raise(reader.ctxContactSales, "OnClick", EventArgs.Empty)
+        Assert.Equal("Sales - Ayurveda Explorer", reader.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FavouritesPane_ShowHide_Add_AndTheCookiesTab()
+        Dim reader As frmReader = Open("http://shop.vendor.example/")
+        reader.mnuFavouritesShowHide.PerformClick()
+        Assert.Equal(0, reader.PanelLeft.Width)
+        reader.mnuFavouritesShowHide.PerformClick()
+        Assert.Equal(160, reader.PanelLeft.Width)
+
+        reader.mnuFavouritesAdd.PerformClick()
+        Assert.Equal("[InternetShortcut]" & vbCrLf & "URL=http://shop.vendor.example/" & vbCrLf, File.ReadAllText(Path.Combine(Favorites, "Web Shop.url")))
+        Dim favourite As TreeNode = reader.tvFavorites.Nodes(0).Nodes(0)
+        Assert.Equal("Web Shop", favourite.Text)
+        reader.tvFavorites.SelectedNode = favourite
+        reader.brw.Navigate("http://www.vendor.example/")
+        Raise(reader.tvFavorites, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal("http://shop.vendor.example/", reader.brw.LocationURL)
+
+        reader.mnuFavouritesCookies.PerformClick()
+        Assert.Same(reader.TabPage2, reader.TabControl1.SelectedTab)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsMenuItems_HandTheSavedSitesToTheLeftToolbar()
+        Dim reader As frmReader = Open()
+        WithDialog(Of frmIset)(Sub(dialog)
+                                   dialog.txtSearch.Text = "http://www.vendor.example/links/"
+                                   dialog.btnOK.PerformClick()
+                               End Sub, AddressOf reader.mnuToolsInternetSet.PerformClick)
+        WithDialog(Of frmMset)(Sub(dialog)
+                                   dialog.txtMail.Text = "http://shop.vendor.example/"
+                                   dialog.btnOK.PerformClick()
+                               End Sub, AddressOf reader.mnuToolsMailSet.PerformClick)
+        Click(reader.tlbLeftSearch)
+        Assert.Equal("http://www.vendor.example/links/", reader.brw.LocationURL)
+        Click(reader.tlbLeftEmail)
+        Assert.Equal("http://shop.vendor.example/", reader.brw.LocationURL)
+    End Sub
+
+    <Fact>
+    Public Sub NewWindow_OpensASecondReader_AndTheTrayIconBringsTheWindowBack()
+        Dim reader As frmReader = Open()
+        reader.mnuFileNew.PerformClick()
+        Assert.Equal(2, Application.OpenForms.OfType(Of frmReader).Count)
+        reader.Hide()
+        Raise(reader.nti, "OnClick", EventArgs.Empty)
+        Assert.True(reader.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ToolsAndHelp_OpenTheirPages_AndInternetOptions()
+        Dim reader As frmReader = Open()
+        reader.mnuToolsUpdate.PerformClick()
+        Assert.Equal("http://portal.vendor.example/AE/update/?nav=ae", reader.brw.LocationURL)
+        reader.mnuToolsPluginsThis.PerformClick()
+        Assert.Equal("http://portal.vendor.example/AE/plugins/", reader.brw.LocationURL)
+        reader.mnuHelpIndex.PerformClick()
+        Assert.Equal("AE Help - Ayurveda Explorer", reader.Text)
+        reader.mnuToolsInternetOptions.PerformClick()
+        Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.Text = "Internet Options")
+    End Sub
+
+End Class

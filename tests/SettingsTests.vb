@@ -1,0 +1,31 @@
+Public Class SettingsTests
+    Inherits Program
+
+    <Fact>
+    Public Sub InternetAndMailSettings_SaveOnOk_ShowOnReopen_CancelSavesNothing()
+        Dim internet As New frmIset
+        internet.Show()
+        internet.txtSearch.Text = "http://www.vendor.example/links/"
+        internet.txtNews.Text = "http://portal.vendor.example/AE/tip/"
+        internet.btnOK.PerformClick()
+        Dim mail As New frmMset
+        mail.Show()
+        mail.txtMail.Text = "http://shop.vendor.example/"
+        mail.btnOK.PerformClick()
+
+        internet = New frmIset
+        internet.Show()
+        Assert.Equal("http://www.vendor.example/links/", internet.txtSearch.Text)
+        Assert.Equal("http://portal.vendor.example/AE/tip/", internet.txtNews.Text)
+        internet.txtSearch.Text = "http://unsaved.example/"
+        internet.btnCancel.PerformClick()
+        mail = New frmMset
+        mail.Show()
+        Assert.Equal("http://shop.vendor.example/", mail.txtMail.Text)
+
+        internet = New frmIset
+        internet.Show()
+        Assert.Equal("http://www.vendor.example/links/", internet.txtSearch.Text)
+    End Sub
+
+End Class
