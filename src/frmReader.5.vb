@@ -284,6 +284,8 @@ Partial Public Class frmReader
         Dim sp() As String
         Dim PathLength As Int16
 
+        ' Each pass flags the cookies afresh, so a cookie is named once however often the list loads.
+        mySpy.ClearBadCookies()
         For Each StrDir In StrDirs
             ' Only files with ".txt" in their path are listed, the same rule KillAllCookies and
             ' KillCookie use for deleting.

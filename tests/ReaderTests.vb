@@ -80,8 +80,7 @@ Public Class ReaderTests
         Assert.Equal("remaove_all", Field(reader, "ntiAction"))
         Assert.True(reader.ntiCookie.Visible)
         Assert.Equal("Tracking Cookies Detected, Click here to Remove", reader.ntiCookie.BalloonTipTitle)
-        Assert.Contains("user@tracker.example[1]", reader.ntiCookie.BalloonTipText)
-        Assert.DoesNotContain("plain", reader.ntiCookie.BalloonTipText)
+        Assert.Equal("user@tracker.example[1]" & vbCr & vbCr, reader.ntiCookie.BalloonTipText)
     End Sub
 
     <Fact>
