@@ -169,4 +169,12 @@ Public Class ReaderTests
         Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.Text = "Internet Options")
     End Sub
 
+    <Fact>
+    Public Sub BannerLink_OpensInTheMainPane_AndTheBannerStaysOnItsPage()
+        Dim reader As frmReader = Open()
+        reader.brwBanner.Navigate("http://shop.vendor.example/")
+        Assert.Equal("http://shop.vendor.example/", reader.brw.LocationURL)
+        Assert.Equal("http://ae.reader-host.example/AE/cfg/banner/", reader.brwBanner.LocationURL)
+    End Sub
+
 End Class

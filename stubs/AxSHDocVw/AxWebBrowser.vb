@@ -32,6 +32,7 @@ Namespace AxSHDocVw
 
         Private ReadOnly pageText As New TextBox
         Private ReadOnly pageLinks As New ListBox
+        Private ReadOnly linksHeight As Integer = pageLinks.Height
         Private ReadOnly history As New List(Of String)
         Private place As Integer = -1
         Private navigation As Integer
@@ -64,6 +65,19 @@ Namespace AxSHDocVw
             AddHandler pageLinks.Click, AddressOf FollowLink
             Controls.Add(pageText)
             Controls.Add(pageLinks)
+        End Sub
+
+        ' A wide, short control (the banner) has the links beside the text; any other has them
+        ' below it, in at most half of the height.
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            If Width > 4 * Height Then
+                pageLinks.Dock = DockStyle.Right
+                pageLinks.Width = Width \ 2
+            Else
+                pageLinks.Dock = DockStyle.Bottom
+                pageLinks.Height = Math.Min(linksHeight, Height \ 2)
+            End If
+            MyBase.OnResize(e)
         End Sub
 
         ' Nothing until a page has loaded; after, an object that a cast to IOleCommandTarget
