@@ -106,7 +106,7 @@ Partial Public Class frmReader
         'asks the user whether they want to open in a new window, and if yes, redirects the request to a seperate instance of the browser
         Dim rVal As MsgBoxResult
         Dim newWin As frmReader
-        rVal = MsgBox("Do you wish to open a new window at: " & vbCr & navigatingTo & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer")
+        rVal = MsgBox("Do you wish to open a new window at: " & vbCr & e.bstrUrl & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer")
         If rVal = MsgBoxResult.Yes Then
             newWin = New frmReader
             newWin.Show()

@@ -177,4 +177,11 @@ Public Class ReaderTests
         Assert.Equal("http://ae.reader-host.example/AE/cfg/banner/", reader.brwBanner.LocationURL)
     End Sub
 
+    <Fact>
+    Public Sub SourcePanel_OpensTheSourceOfThePageShown()
+        Dim reader As frmReader = Open("http://shop.vendor.example/")
+        Raise(reader.sts, "OnPanelClick", New StatusBarPanelClickEventArgs(reader.sbVS, MouseButtons.Left, 1, 0, 0))
+        Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.Text = "Source of http://shop.vendor.example/")
+    End Sub
+
 End Class
