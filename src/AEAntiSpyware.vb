@@ -4,7 +4,7 @@ Public Class AEAntiSpyware
 
     Private version As String = "No version supplied"
     Private pCookieSites As String 'URL cookie site list
-    Private pCookieArray() As String 'array of cookie site names
+    Private pCookieArray() As String = {} 'array of cookie site names
     Private strBadCookies As String 'string containing Anti Spyware-determined 'bad cookies'....
     Private strBadCookieTitles As String
     Private pBad As Boolean = False 'indicates there are bad cookies.....
@@ -42,6 +42,7 @@ Public Class AEAntiSpyware
             pCookieSites = Request("http://www.aesite.example/AE/cfg/anti-spy/cookie_sites.mapae")
             ' If the list uses CR LF line endings, every entry after the first keeps a leading LF.
             pCookieArray = Split(pCookieSites, vbCr)
+            Return True
         Catch ex As Exception
             Return False
         End Try
@@ -64,7 +65,8 @@ Public Class AEAntiSpyware
         ' The title must contain a "."; otherwise LastIndexOf gives -1 and Substring throws.
         CookieTitle = CookieTitle.Substring(0, CookieTitle.LastIndexOf("."))
         Dim s As Object, URL As String
-        ' GetCookieDefinitions must run first, because a Nothing array makes For Each throw.
+        found = False
+        ' Until GetCookieDefinitions has fetched the list, it is empty and no cookie is flagged.
         For Each s In pCookieArray
             URL = ""
             If CookieTitle.IndexOf("@") <> -1 Then

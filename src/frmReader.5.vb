@@ -302,7 +302,7 @@ Partial Public Class frmReader
                 mySpy.ae_version = version
                 ' The node is added to the tree before it is checked, so flagged cookies are
                 ' listed too.
-                bSpywareTracking = mySpy.SpywareCookie(StrDir, t.Text)
+                If mySpy.SpywareCookie(StrDir, t.Text) Then bSpywareTracking = True
             End If
         Next
 

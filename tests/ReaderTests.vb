@@ -73,14 +73,38 @@ Public Class ReaderTests
 
     <Fact>
     Public Sub Cookies_AListedSiteIsFlagged_AnUnlistedOneIsLeftAlone()
-        File.WriteAllText(Path.Combine(Cookies, "user@tracker.example[1].txt"), "id")
         File.WriteAllText(Path.Combine(Cookies, "user@plain.example[1].txt"), "id")
+        File.WriteAllText(Path.Combine(Cookies, "user@tracker.example[1].txt"), "id")
+        ' A clean cookie is the last one checked, whatever order the folder lists them in.
+        Dim clean As Integer = 1
+        Do Until Directory.GetFiles(Cookies).Last.Contains("@plain")
+            clean += 1
+            File.WriteAllText(Path.Combine(Cookies, "user@plain.example[" & clean & "].txt"), "id")
+        Loop
         Dim reader As frmReader = Open()
-        Assert.Equal(2, reader.tvCookies.Nodes(0).Nodes.Count)
+        Assert.Equal(clean + 1, reader.tvCookies.Nodes(0).Nodes.Count)
         Assert.Equal("remaove_all", Field(reader, "ntiAction"))
         Assert.True(reader.ntiCookie.Visible)
         Assert.Equal("Tracking Cookies Detected, Click here to Remove", reader.ntiCookie.BalloonTipTitle)
         Assert.Equal("user@tracker.example[1]" & vbCr & vbCr, reader.ntiCookie.BalloonTipText)
+        Assert.False(reader.mySpy.SpywareCookie(Path.Combine(Cookies, "user@plain.example[1].txt"), "user@plain.example[1].txt"))
+        Assert.True(reader.mySpy.GetCookieDefinitions())
+    End Sub
+
+    <Fact>
+    Public Sub Cookies_WithoutTheDefinitions_AreListed_NoneFlagged()
+        File.WriteAllText(Path.Combine(Cookies, "user@tracker.example[1].txt"), "id")
+        Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://localhost:1/")
+        Dim reader As frmReader
+        Try
+            reader = Open()
+            Assert.False(reader.mySpy.GetCookieDefinitions())
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+        End Try
+        Assert.Equal(1, reader.tvCookies.Nodes(0).Nodes.Count)
+        Assert.False(reader.ntiCookie.Visible)
     End Sub
 
     <Fact>
