@@ -187,7 +187,7 @@ Partial Public Class frmReader
                 End If
             Loop Until sItem Is Nothing
 
-            sSplit = Split(sl.Items(1), "URL=", -1, CompareMethod.Text)
+            sSplit = Split(sl.Items(sl.FindString("URL=")), "URL=", -1, CompareMethod.Text)
             Return sSplit(1)
 
         Catch oEx As Exception
@@ -224,7 +224,7 @@ Partial Public Class frmReader
 
     Private Sub tvFavorites_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvFavorites.DoubleClick
         ' simple double-click navigates to link
-        If InStr(CurNode.Tag, "http://", CompareMethod.Text) Then
+        If InStr(CurNode.Tag, "http://", CompareMethod.Text) Or InStr(CurNode.Tag, "https://", CompareMethod.Text) Then
             brw.Navigate(CurNode.Tag)
         End If
     End Sub
