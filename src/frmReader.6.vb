@@ -265,7 +265,8 @@ Partial Public Class frmReader
         'progress of the transfer of information from the webserver to the browser
         Me.pgrStatus.Maximum = e.progressMax
         ' A zero value hides the bar, so the bar shows only while a transfer is under way.
-        Me.pgrStatus.Value = e.progress  'if the progress is 0, hide it
+        ' The -1 of a finished transfer, or a value past the maximum, is held within the bar's range.
+        Me.pgrStatus.Value = Math.Max(0, Math.Min(e.progress, e.progressMax))  'if the progress is 0, hide it
         If Me.pgrStatus.Value = 0 Then
             Me.pgrStatus.Visible = False
         Else
@@ -303,7 +304,7 @@ Partial Public Class frmReader
             Me.sts.Panels(0).Text = "Parsing data in " & Me.brw.LocationURL
 
             'removes the bracket
-        ElseIf InStr(decodedStr, "item") <> 0 Then
+        ElseIf InStr(decodedStr, "item") <> 0 And Replace(decodedStr, "(", "") Like "#*" Then
 
             ' Worked example: "(3 items remaining) Downloading picture x.gif" becomes "3
             ' Downloading picture x.gif", so ctr2 is 1 and remainingItems is 3.
@@ -317,7 +318,7 @@ Partial Public Class frmReader
 
             ' The loop counts the leading digits of the status text; ctr2 ends as that count and
             ' is used below to split the number from the item name.
-            For ctr1 = 0 To decodedStr.Length
+            For ctr1 = 0 To decodedStr.Length - 1
 
                 'on each iteration the counter is incremented if the next character is an integer, also it should not encounter a space before it encounters a numeric character
                 If decodedStr.Chars(ctr1) = "0" Or decodedStr.Chars(ctr1) = "1" Or decodedStr.Chars(ctr1) = "2" Or decodedStr.Chars(ctr1) = "3" Or decodedStr.Chars(ctr1) = "4" Or decodedStr.Chars(ctr1) = "5" Or decodedStr.Chars(ctr1) = "6" Or decodedStr.Chars(ctr1) = "7" Or decodedStr.Chars(ctr1) = "8" Or decodedStr.Chars(ctr1) = "9" Then

@@ -56,6 +56,11 @@ Public MustInherit Class Program
         control.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {e})
     End Sub
 
+    ' Calls a handler of brw's events with values that the stand-in's pages do not give.
+    Protected Shared Sub Fire(ByVal reader As frmReader, ByVal handler As String, ByVal e As Object)
+        GetType(frmReader).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(reader, {reader.brw, e})
+    End Sub
+
     Protected Shared Function Field(ByVal reader As frmReader, ByVal name As String) As Object
         Return GetType(frmReader).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(reader)
     End Function

@@ -63,6 +63,19 @@ Public Class ReaderTests
     End Sub
 
     <Fact>
+    Public Sub StatusAndProgress_ItemCountsAndHoveredLinks_TheBarHidesOnceDone()
+        Dim reader As frmReader = Open("http://shop.vendor.example/")
+        Fire(reader, "brw_StatusTextChange", New AxSHDocVw.DWebBrowserEvents2_StatusTextChangeEvent("(3 items remaining) Downloading picture x.gif"))
+        Assert.Equal("Downloading item 3 -   x.gif", reader.sbStatus.Text)
+        Fire(reader, "brw_StatusTextChange", New AxSHDocVw.DWebBrowserEvents2_StatusTextChangeEvent("http://shop.vendor.example/items.html"))
+        Assert.Equal("http://shop.vendor.example/items.html", reader.sbStatus.Text)
+        Fire(reader, "brw_ProgressChange", New AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent(50, 100))
+        Assert.True(reader.pgrStatus.Visible)
+        Fire(reader, "brw_ProgressChange", New AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent(-1, 100))
+        Assert.False(reader.pgrStatus.Visible)
+    End Sub
+
+    <Fact>
     Public Sub BadUrl_GivesThePortalForErrorPages_CutsTheHeader_KeepsOthers()
         Dim reader As New frmReader
         Assert.Equal("http://portal.vendor.example/AE/", reader.badURL("http://portal.vendor.example/AE/error/404.html"))
