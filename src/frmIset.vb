@@ -33,9 +33,9 @@ Public Class frmIset
     'save a string variable to disk and overwrites any file already at that location
     Function SaveTextToFile(ByVal strData As String, _
         ByVal FullPath As String, _
-        Optional ByVal ErrInfo As String = "") As Boolean
-        ' Stays False unless the writer is opened, written and closed without an exception; this
-        ' return value is the only failure signal because ErrInfo is passed ByVal.
+        Optional ByRef ErrInfo As String = "") As Boolean
+        ' Stays False unless the writer is opened, written and closed without an exception; on a
+        ' failure ErrInfo takes the exception's message.
         Dim bAns As Boolean = False
         Try
             Dim objReader As System.IO.StreamWriter
@@ -51,10 +51,13 @@ Public Class frmIset
     End Function
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        'save contents of textboxes to setting config files and close form
-        SaveTextToFile(txtSearch.Text, "C:\TALLANIX\AE\cfg\d_search.mapae")
-        SaveTextToFile(txtNews.Text, "C:\TALLANIX\AE\cfg\d_news.mapae")
-        Me.Close()
+        'save contents of textboxes to setting config files and close form; a failed save says why and keeps the form open
+        Dim errInfo As String = ""
+        If SaveTextToFile(txtSearch.Text, "C:\TALLANIX\AE\cfg\d_search.mapae", errInfo) And SaveTextToFile(txtNews.Text, "C:\TALLANIX\AE\cfg\d_news.mapae", errInfo) Then
+            Me.Close()
+        Else
+            MsgBox(errInfo, MsgBoxStyle.Exclamation, "Ayurveda Explorer")
+        End If
     End Sub
 
     Private Sub lnkSearch_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkSearch.LinkClicked

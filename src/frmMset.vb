@@ -20,9 +20,13 @@ Public Class frmMset
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' This is the file refreshDefaults reads into d_email, so the saved address shows next
-        ' time the dialog loads.
-        SaveTextToFile(txtMail.Text, "C:\Fabrikam\AE\cfg\d_email.mapae", "")
-        Me.Close()
+        ' time the dialog loads. A failed save says why and keeps the dialog open.
+        Dim errInfo As String = ""
+        If SaveTextToFile(txtMail.Text, "C:\Fabrikam\AE\cfg\d_email.mapae", errInfo) Then
+            Me.Close()
+        Else
+            MsgBox(errInfo, MsgBoxStyle.Exclamation, "Ayurveda Explorer")
+        End If
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -75,7 +79,7 @@ Module ConfigFiles
     End Function
 
     'Saves the text File.
-    Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByVal ErrInfo As String = "") As Boolean
+    Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
         Dim objReader As StreamWriter
         Try

@@ -26,6 +26,8 @@ Public MustInherit Class Program
             Directory.CreateDirectory(folder)
         Next
         For Each saved As String In {SavedSearch, SavedNews, SavedEmail}
+            ' A test may take a settings folder away; the next finds it there again.
+            Directory.CreateDirectory(Path.GetDirectoryName(saved.Replace("\", "/")))
             File.Delete(saved.Replace("\", "/"))
         Next
     End Sub
@@ -65,10 +67,10 @@ Public MustInherit Class Program
         Return GetType(frmReader).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(reader)
     End Function
 
-    ' Runs answer on the first dialog of type T that a modal call shows, then that call.
+    ' Runs answer on the newest dialog of type T once a modal call shows it, then that call.
     Protected Shared Sub WithDialog(Of T As Form)(ByVal answer As Action(Of T), ByVal modal As Action)
         Dim handler As EventHandler = Sub()
-                                          Dim dialog As T = Application.OpenForms.OfType(Of T).FirstOrDefault
+                                          Dim dialog As T = Application.OpenForms.OfType(Of T).LastOrDefault
                                           If dialog IsNot Nothing AndAlso dialog.Visible Then
                                               RemoveHandler Application.Idle, handler
                                               answer(dialog)

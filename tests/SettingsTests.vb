@@ -28,4 +28,20 @@ Public Class SettingsTests
         Assert.Equal("http://www.vendor.example/links/", internet.txtSearch.Text)
     End Sub
 
+    <Fact>
+    Public Sub Settings_AFailedSave_SaysWhy_AndKeepsTheDialogOpen()
+        Directory.Delete("C:/TALLANIX/AE/cfg", True)
+        Directory.Delete("C:/Fabrikam/AE/cfg", True)
+        For Each dialog As Form In {New frmIset, New frmMset}
+            dialog.Show()
+            Dim box As Form = Nothing
+            WithDialog(Of Form)(Sub(shown)
+                                    box = shown
+                                    shown.Close()
+                                End Sub, AddressOf dialog.AcceptButton.PerformClick)
+            Assert.Equal("Ayurveda Explorer", box.Text)
+            Assert.True(dialog.Visible)
+        Next
+    End Sub
+
 End Class
