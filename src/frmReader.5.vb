@@ -479,7 +479,7 @@ Partial Public Class frmReader
             ' compares whole strings.
             Case "http://www.vendor.example/" ' --- home
                 tlbTop.Buttons(0).Pushed = True
-            Case "http://www.vendor.example/index.html/" ' --- home
+            Case "http://www.vendor.example/index.html" ' --- home
                 tlbTop.Buttons(0).Pushed = True
             Case "http://portal.vendor.example/AE/" ' portal home
                 tlbTop.Buttons(1).Pushed = True
@@ -487,7 +487,7 @@ Partial Public Class frmReader
                 tlbTop.Buttons(1).Pushed = True
             Case "http://shop.vendor.example/" ' shop
                 tlbTop.Buttons(2).Pushed = True
-            Case "http:/shop.vendor.example/index.html/" ' shop
+            Case "http://shop.vendor.example/index.html" ' shop
                 tlbTop.Buttons(2).Pushed = True
             Case "http://products.vendor.example/" ' products
                 tlbTop.Buttons(3).Pushed = True
