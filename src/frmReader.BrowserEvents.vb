@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class frmReader
     Inherits System.Windows.Forms.Form
 
-#Region "Security Frame"
+#Region "Command target"
 
     ''' <summary>
     ''' For an InterfaceIsIUnknown import, the GUID and the order of the methods must match the COM

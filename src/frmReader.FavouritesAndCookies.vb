@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class frmReader
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
+#Region "Left toolbar and favourites"
 
     Private Sub tlbLeft_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbLeft.ButtonClick
         refreshDefaults()
