@@ -209,9 +209,7 @@ Partial Public Class frmReader
         'asks if the user wants to close the window if requested by JavaScript
         If InStr(e.uRL, "javascript:window.close()", CompareMethod.Text) <> 0 Then
             Dim rval As MsgBoxResult
-            ' 36 is YesNo (4) plus Question (32), the same as the MsgBoxStyle flags used
-            ' elsewhere.
-            rval = MsgBox(Me.brw.LocationURL & vbCr & "is attempting to close the window. Do you wish to allow this?", 36, "Close Window - Ayurveda Explorer")
+            rval = MsgBox(Me.brw.LocationURL & vbCr & "is attempting to close the window. Do you wish to allow this?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Close Window - Ayurveda Explorer")
             ' Close runs in the middle of the handler, and the suffix check below still runs.
             If rval = MsgBoxResult.Yes Then Me.Close()
         End If

@@ -341,9 +341,8 @@ Partial Public Class frmReader
         Dim vIn As Object
         Try
             vRet = CType(brw.Document, IOleCommandTarget)
-            ' The three dialog functions differ only in the command ID passed to Exec (3 here, 2
-            ' for ViewSource, 1 for Find).
-            Call vRet.Exec(cmdGUID, 3, 0, vIn, vIn)
+            ' The three dialog functions differ only in the command ID passed to Exec.
+            Call vRet.Exec(cmdGUID, MiscCommandTarget.Options, 0, vIn, vIn)
         Catch eX As Exception
             ' Error 91 is raised when no document is loaded yet and the cast gives Nothing.
             If Err.Number = 91 Then
@@ -359,7 +358,7 @@ Partial Public Class frmReader
         Dim vIn As Object
         Try
             vRet = CType(brw.Document, IOleCommandTarget)
-            Call vRet.Exec(cmdGUID, 2, 0, vIn, vIn)
+            Call vRet.Exec(cmdGUID, MiscCommandTarget.ViewSource, 0, vIn, vIn)
         Catch eX As Exception
             If Err.Number = 91 Then
                 MsgBox("Please open Ayurveda Explorer before accessing this function.", MsgBoxStyle.Information, "Ayurveda Explorer - Windows Internet Options")
@@ -374,7 +373,7 @@ Partial Public Class frmReader
         Dim vIn As Object
         Try
             vRet = CType(brw.Document, IOleCommandTarget)
-            Call vRet.Exec(cmdGUID, 1, 0, vIn, vIn)
+            Call vRet.Exec(cmdGUID, MiscCommandTarget.Find, 0, vIn, vIn)
         Catch eX As Exception
             If Err.Number = 91 Then
                 MsgBox("Please open Ayurveda Explorer before accessing this function.", MsgBoxStyle.Information, "Ayurveda Explorer - Windows Internet Options")
