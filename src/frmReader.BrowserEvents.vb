@@ -337,7 +337,7 @@ Partial Public Class frmReader
             decodedStr = Replace(decodedStr, "Downloading picture ", "")
 
             'displays the output
-            Me.sts.Panels(0).Text = "Downloading item " & CStr(remainingItems) & " - " & decodedStr
+            Me.sts.Panels(0).Text = "Downloading item " & remainingItems & " - " & decodedStr
 
         ElseIf InStr(decodedStr, "Done") <> 0 Then
             Me.sts.Panels(0).Text = "Document transfer complete."

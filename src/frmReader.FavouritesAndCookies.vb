@@ -240,7 +240,7 @@ Partial Public Class frmReader
                     ' the Favorites folder.
                     x.AddFavorite(brw.LocationURL, brw.LocationName)
                 Catch eX As Exception
-                    MsgBox(eX.Message.ToString)
+                    MsgBox(eX.Message)
                 End Try
                 x = Nothing
                 LoadFavorites()
@@ -250,7 +250,7 @@ Partial Public Class frmReader
                 Try
                     x.ShowBrowserUI("OrganizeFavorites", vArg)
                 Catch eX As Exception
-                    MsgBox(eX.Message.ToString)
+                    MsgBox(eX.Message)
                 End Try
                 x = Nothing
                 LoadFavorites()
@@ -348,7 +348,7 @@ Partial Public Class frmReader
             If Err.Number = 91 Then
                 MsgBox("Please open Ayurveda Explorer before accessing this function.", MsgBoxStyle.Information, "Ayurveda Explorer - Windows Internet Options")
             ElseIf Err.Number >= 0 Then
-                MsgBox(eX.Message.ToString & Err.Number, MsgBoxStyle.Exclamation, "Ayurveda Explorer Error")
+                MsgBox(eX.Message & Err.Number, MsgBoxStyle.Exclamation, "Ayurveda Explorer Error")
             End If
         End Try
     End Sub
@@ -363,7 +363,7 @@ Partial Public Class frmReader
             If Err.Number = 91 Then
                 MsgBox("Please open Ayurveda Explorer before accessing this function.", MsgBoxStyle.Information, "Ayurveda Explorer - Windows Internet Options")
             ElseIf Err.Number >= 0 Then
-                MsgBox(eX.Message.ToString & Err.Number, MsgBoxStyle.Exclamation, "Ayurveda Explorer Error")
+                MsgBox(eX.Message & Err.Number, MsgBoxStyle.Exclamation, "Ayurveda Explorer Error")
             End If
         End Try
     End Sub
@@ -378,7 +378,7 @@ Partial Public Class frmReader
             If Err.Number = 91 Then
                 MsgBox("Please open Ayurveda Explorer before accessing this function.", MsgBoxStyle.Information, "Ayurveda Explorer - Windows Internet Options")
             ElseIf Err.Number >= 0 Then
-                MsgBox(eX.Message.ToString & Err.Number, MsgBoxStyle.Exclamation, "Ayurveda Explorer Error")
+                MsgBox(eX.Message & Err.Number, MsgBoxStyle.Exclamation, "Ayurveda Explorer Error")
             End If
         End Try
     End Sub
@@ -409,7 +409,7 @@ Partial Public Class frmReader
                                  MessageBoxButtons.OK, _
                                  MessageBoxIcon.Information)
             Catch e As Exception
-                MsgBox(e.Message.ToString, MsgBoxStyle.Exclamation, "Ayurveda Explorer")
+                MsgBox(e.Message, MsgBoxStyle.Exclamation, "Ayurveda Explorer")
             End Try
         End If
         LoadCookies()
@@ -422,7 +422,7 @@ Partial Public Class frmReader
                 File.Delete(oCookie)
             End If
         Catch e As Exception
-            MsgBox(e.Message.ToString, MsgBoxStyle.Exclamation, "Ayurveda Explorer Cookie Deleter")
+            MsgBox(e.Message, MsgBoxStyle.Exclamation, "Ayurveda Explorer Cookie Deleter")
         End Try
         LoadCookies()
     End Sub
