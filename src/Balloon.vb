@@ -61,8 +61,6 @@ Public Class Balloon
 
     Shared Sub NotifyBalloon(ByRef ntfyIcon As NotifyIcon, ByVal Title As String, ByVal Info As String, ByVal Type As BalloonMessageType, ByVal Timeout As Integer)
 
-        ' await balloon success msg
-        Dim result As Integer
         Dim ntfyIconT As System.Type = GetType(NotifyIcon)
 
         ' Where NotifyIcon has no Win32 fields (Mono), the icon shows the balloon itself.
@@ -91,8 +89,7 @@ Public Class Balloon
         ntfyicondat.dwStateMask = 0
         ntfyicondat.hIcon = IntPtr.Zero
         ntfyicondat.szTip = ""
-        Dim uCallBackMsg As New IntPtr(512)
-        ntfyicondat.uCallbackMessage = uCallBackMsg
+        ntfyicondat.uCallbackMessage = New IntPtr(512)
         ntfyicondat.szInfoTitle = Title
         ntfyicondat.uTimeout = Timeout
         ntfyicondat.hwnd = niHwnd
@@ -110,7 +107,7 @@ Public Class Balloon
         ntfyicondat.cbSize = Marshal.SizeOf(ntfyicondat)
 
         ' NIM_MODIFY needs the icon to be already shown. The result is not checked.
-        result = Shell_NotifyIconA(NIM_MODIFY, ntfyicondat)
+        Shell_NotifyIconA(NIM_MODIFY, ntfyicondat)
 
     End Sub
 

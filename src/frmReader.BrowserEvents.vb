@@ -79,12 +79,10 @@ Partial Public Class frmReader
     Private Sub brw_NewWindow2(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NewWindow2Event) Handles brw.NewWindow2
 
         'asks the user whether they want to open in a new window, and if yes, redirects the request to a seperate instance of the browser
-        Dim rVal As MsgBoxResult
         Dim newWin As frmReader
         ' The prompt and the new window use navigatingTo, which holds the URL from the most recent
         ' BeforeNavigate2.
-        rVal = MsgBox("Do you wish to open a new window at: " & vbCr & navigatingTo & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer")
-        If rVal = MsgBoxResult.Yes Then
+        If MsgBox("Do you wish to open a new window at: " & vbCr & navigatingTo & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer") = MsgBoxResult.Yes Then
             newWin = New frmReader
             newWin.Show()
             newWin.lblDisplay.Visible = False
@@ -104,10 +102,8 @@ Partial Public Class frmReader
     Private Sub brw_NewWindow3(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NewWindow3Event) Handles brw.NewWindow3
 
         'asks the user whether they want to open in a new window, and if yes, redirects the request to a seperate instance of the browser
-        Dim rVal As MsgBoxResult
         Dim newWin As frmReader
-        rVal = MsgBox("Do you wish to open a new window at: " & vbCr & e.bstrUrl & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer")
-        If rVal = MsgBoxResult.Yes Then
+        If MsgBox("Do you wish to open a new window at: " & vbCr & e.bstrUrl & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer") = MsgBoxResult.Yes Then
             newWin = New frmReader
             newWin.Show()
             newWin.lblDisplay.Visible = False
@@ -179,9 +175,7 @@ Partial Public Class frmReader
         If InStr(e.uRL, "javascript:window.open(", CompareMethod.Text) <> 0 Then
 
             'if the navigation request is issues by javascript's window.open, asks the user
-            Dim rval As MsgBoxResult
-            rval = MsgBox("Do you wish to open a new window at: " & vbCr & navigatingTo & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer")
-            If rval = MsgBoxResult.Yes Then
+            If MsgBox("Do you wish to open a new window at: " & vbCr & navigatingTo & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer") = MsgBoxResult.Yes Then
 
                 'the uRL is not returned in a tidy way by brw.BeforeNavigate2 so must be cleaned up
                 If navigatingTo.IndexOf(Chr(34)) > -1 Then
@@ -208,10 +202,8 @@ Partial Public Class frmReader
 
         'asks if the user wants to close the window if requested by JavaScript
         If InStr(e.uRL, "javascript:window.close()", CompareMethod.Text) <> 0 Then
-            Dim rval As MsgBoxResult
-            rval = MsgBox(Me.brw.LocationURL & vbCr & "is attempting to close the window. Do you wish to allow this?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Close Window - Ayurveda Explorer")
             ' Close runs in the middle of the handler, and the suffix check below still runs.
-            If rval = MsgBoxResult.Yes Then Me.Close()
+            If MsgBox(Me.brw.LocationURL & vbCr & "is attempting to close the window. Do you wish to allow this?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Close Window - Ayurveda Explorer") = MsgBoxResult.Yes Then Me.Close()
         End If
 
         'checks and adds a suffix to a user's uRL for advertisement tracking if the uRL points to the content server
@@ -277,8 +269,7 @@ Partial Public Class frmReader
 
         'changes the status text according to the information that is received form the webserver
 
-        Dim decodedStr As String = ""
-        decodedStr = e.text
+        Dim decodedStr As String = e.text
         Dim ctr1, ctr2 As Integer
 
         'shows the status bar if there is status text
@@ -328,8 +319,7 @@ Partial Public Class frmReader
             Next
 
             'sets a variable to equal the leading digits of the string which contain the number of remaining items to be downloaded
-            Dim remainingItems As Integer = 0
-            remainingItems = CInt(Strings.Left(decodedStr, ctr2))
+            Dim remainingItems As Integer = CInt(Strings.Left(decodedStr, ctr2))
 
             'removes the items up to the item name from the string
             decodedStr = decodedStr.Remove(0, ctr2)

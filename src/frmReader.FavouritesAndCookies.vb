@@ -337,12 +337,10 @@ Partial Public Class frmReader
     End Sub
 
     Public Sub InternetOptions()
-        Dim vRet As IOleCommandTarget
         Dim vIn As Object
         Try
-            vRet = CType(brw.Document, IOleCommandTarget)
             ' The three dialog functions differ only in the command ID passed to Exec.
-            Call vRet.Exec(cmdGUID, MiscCommandTarget.Options, 0, vIn, vIn)
+            Call CType(brw.Document, IOleCommandTarget).Exec(cmdGUID, MiscCommandTarget.Options, 0, vIn, vIn)
         Catch eX As Exception
             ' Error 91 is raised when no document is loaded yet and the cast gives Nothing.
             If Err.Number = 91 Then
@@ -354,11 +352,9 @@ Partial Public Class frmReader
     End Sub
 
     Public Sub ViewSource()
-        Dim vRet As IOleCommandTarget
         Dim vIn As Object
         Try
-            vRet = CType(brw.Document, IOleCommandTarget)
-            Call vRet.Exec(cmdGUID, MiscCommandTarget.ViewSource, 0, vIn, vIn)
+            Call CType(brw.Document, IOleCommandTarget).Exec(cmdGUID, MiscCommandTarget.ViewSource, 0, vIn, vIn)
         Catch eX As Exception
             If Err.Number = 91 Then
                 MsgBox("Please open Ayurveda Explorer before accessing this function.", MsgBoxStyle.Information, "Ayurveda Explorer - Windows Internet Options")
@@ -369,11 +365,9 @@ Partial Public Class frmReader
     End Sub
 
     Public Sub Find()
-        Dim vRet As IOleCommandTarget
         Dim vIn As Object
         Try
-            vRet = CType(brw.Document, IOleCommandTarget)
-            Call vRet.Exec(cmdGUID, MiscCommandTarget.Find, 0, vIn, vIn)
+            Call CType(brw.Document, IOleCommandTarget).Exec(cmdGUID, MiscCommandTarget.Find, 0, vIn, vIn)
         Catch eX As Exception
             If Err.Number = 91 Then
                 MsgBox("Please open Ayurveda Explorer before accessing this function.", MsgBoxStyle.Information, "Ayurveda Explorer - Windows Internet Options")
