@@ -218,14 +218,14 @@ Partial Public Class frmReader
 
     Private Sub tvFavorites_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvFavorites.AfterSelect
         'remember the selected node for a simple double click
-        CurNode = e.Node
+        CurFavoriteNode = e.Node
     End Sub
 
 
     Private Sub tvFavorites_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvFavorites.DoubleClick
         ' simple double-click navigates to link
-        If InStr(CurNode.Tag, "http://", CompareMethod.Text) Or InStr(CurNode.Tag, "https://", CompareMethod.Text) Then
-            brw.Navigate(CurNode.Tag)
+        If InStr(CurFavoriteNode.Tag, "http://", CompareMethod.Text) Or InStr(CurFavoriteNode.Tag, "https://", CompareMethod.Text) Then
+            brw.Navigate(CurFavoriteNode.Tag)
         End If
     End Sub
 

@@ -169,11 +169,8 @@ Partial Public Class frmReader
     Public CurUrl As String
     Private NewFromMenu As Boolean
     Private tmpURL As String
-    ''' <summary>
-    ''' cCurNode and CurNode are separate fields that differ only in the leading c.
-    ''' </summary>
-    Private cCurNode As TreeNode
-    Dim CurNode As TreeNode
+    Private CurCookieNode As TreeNode
+    Dim CurFavoriteNode As TreeNode
     Dim cmdGUID As System.Guid
 
     ''' <summary>
