@@ -38,10 +38,10 @@ Public Class frmIset
         ' failure ErrInfo takes the exception's message.
         Dim bAns As Boolean = False
         Try
-            Dim objReader As System.IO.StreamWriter
-            objReader = New System.IO.StreamWriter(FullPath)
-            objReader.Write(strData)
-            objReader.Close()
+            Dim objWriter As System.IO.StreamWriter
+            objWriter = New System.IO.StreamWriter(FullPath)
+            objWriter.Write(strData)
+            objWriter.Close()
             bAns = True
         Catch Ex As Exception
             ' Handle exception.

@@ -81,7 +81,7 @@ Partial Public Class frmReader
 
             Dim StrDirs(), StrDir As String
             Dim sp() As String
-            Dim PathLength As Int16
+            Dim LastPart As Int16
             Dim oFile As System.IO.FileInfo
             'get each folder
             StrDirs = Directory.GetDirectories(FolderPath(System.Environment.SpecialFolder.Favorites))
@@ -90,10 +90,10 @@ Partial Public Class frmReader
                 ' The last path segment is the folder name, e.g. "...\Favorites\Links" gives
                 ' "Links".
                 sp = Split(StrDir, Path.DirectorySeparatorChar, -1, CompareMethod.Text)
-                PathLength = UBound(sp)
+                LastPart = UBound(sp)
                 t.ImageIndex = 18
                 t.SelectedImageIndex = 19
-                t.Text = sp(PathLength)
+                t.Text = sp(LastPart)
                 t.Tag = StrDir
                 tvFavorites.Nodes(0).Nodes.Add(t)
                 ' Only one level below each top folder is loaded, because LoadSubFolders does not
@@ -133,17 +133,17 @@ Partial Public Class frmReader
             'populates with subfolders
             Dim StrDirs(), StrDir As String
             Dim sp() As String
-            Dim PathLength As Int16
+            Dim LastPart As Int16
             Dim oFile As System.IO.FileInfo
             'get each folder
             StrDirs = Directory.GetDirectories(mPath)
             For Each StrDir In StrDirs
                 t = New System.Windows.Forms.TreeNode
                 sp = Split(StrDir, Path.DirectorySeparatorChar, -1, CompareMethod.Text)
-                PathLength = UBound(sp)
+                LastPart = UBound(sp)
                 t.ImageIndex = 18
                 t.SelectedImageIndex = 19
-                t.Text = sp(PathLength)
+                t.Text = sp(LastPart)
                 ' Sub-folder nodes get no Tag and no children.
                 mNode.Nodes.Add(t)
             Next
@@ -282,7 +282,7 @@ Partial Public Class frmReader
         StrDirs = Directory.GetFiles(FolderPath(System.Environment.SpecialFolder.Cookies))
         Dim t As System.Windows.Forms.TreeNode
         Dim sp() As String
-        Dim PathLength As Int16
+        Dim LastPart As Int16
 
         ' Each pass flags the cookies afresh, so a cookie is named once however often the list loads.
         mySpy.ClearBadCookies()
@@ -292,11 +292,11 @@ Partial Public Class frmReader
             If InStr(StrDir, ".txt", CompareMethod.Text) Then
                 t = New System.Windows.Forms.TreeNode
                 sp = Split(StrDir, Path.DirectorySeparatorChar, -1, CompareMethod.Text)
-                PathLength = UBound(sp)
+                LastPart = UBound(sp)
                 t.ImageIndex = 20
                 t.SelectedImageIndex = 20
                 t.Tag = StrDir
-                t.Text = sp(PathLength)
+                t.Text = sp(LastPart)
                 tvCookies.Nodes(0).Nodes.Add(t)
                 ' The version is handed over before each check.
                 mySpy.ae_version = version
