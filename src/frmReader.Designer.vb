@@ -100,11 +100,11 @@ Partial Public Class frmReader
         Me.tvFavorites = New System.Windows.Forms.TreeView
         Me.TabPage2 = New System.Windows.Forms.TabPage
         Me.tvCookies = New System.Windows.Forms.TreeView
-        Me.ToolBar3 = New System.Windows.Forms.ToolBar
-        Me.ToolBarButton8 = New System.Windows.Forms.ToolBarButton
-        Me.ToolBarButton9 = New System.Windows.Forms.ToolBarButton
-        Me.ToolBarButton10 = New System.Windows.Forms.ToolBarButton
-        Me.ToolBarButton11 = New System.Windows.Forms.ToolBarButton
+        Me.tlbFavourites = New System.Windows.Forms.ToolBar
+        Me.tlbFavouritesAdd = New System.Windows.Forms.ToolBarButton
+        Me.tlbFavouritesOrganize = New System.Windows.Forms.ToolBarButton
+        Me.tlbFavouritesSeparator = New System.Windows.Forms.ToolBarButton
+        Me.tlbFavouritesClose = New System.Windows.Forms.ToolBarButton
         Me.help = New System.Windows.Forms.HelpProvider
         Me.nti = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.ntiCookie = New System.Windows.Forms.NotifyIcon(Me.components)
@@ -620,7 +620,7 @@ Partial Public Class frmReader
         'PanelLeft
         '
         Me.PanelLeft.Controls.Add(Me.TabControl1)
-        Me.PanelLeft.Controls.Add(Me.ToolBar3)
+        Me.PanelLeft.Controls.Add(Me.tlbFavourites)
         Me.PanelLeft.Dock = System.Windows.Forms.DockStyle.Left
         Me.help.SetHelpString(Me.PanelLeft, "Favourites/Cookies Panel: Displays options for your favourite web pages and cook" & _
                 "ies")
@@ -700,45 +700,45 @@ Partial Public Class frmReader
         Me.tvCookies.Size = New System.Drawing.Size(150, 414)
         Me.tvCookies.TabIndex = 0
         '
-        'ToolBar3
+        'tlbFavourites
         '
-        Me.ToolBar3.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
-        Me.ToolBar3.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton8, Me.ToolBarButton9, Me.ToolBarButton10, Me.ToolBarButton11})
-        Me.ToolBar3.DropDownArrows = True
-        Me.help.SetHelpString(Me.ToolBar3, "Favourites Toolbar: Displays options for adding and organising your favourite web" & _
+        Me.tlbFavourites.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
+        Me.tlbFavourites.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tlbFavouritesAdd, Me.tlbFavouritesOrganize, Me.tlbFavouritesSeparator, Me.tlbFavouritesClose})
+        Me.tlbFavourites.DropDownArrows = True
+        Me.help.SetHelpString(Me.tlbFavourites, "Favourites Toolbar: Displays options for adding and organising your favourite web" & _
                 " pages, and closing the favourites/cookies pane")
-        Me.ToolBar3.ImageList = Me.ImageList1
-        Me.ToolBar3.Location = New System.Drawing.Point(0, 0)
-        Me.ToolBar3.Name = "ToolBar3"
-        Me.help.SetShowHelp(Me.ToolBar3, True)
-        Me.ToolBar3.ShowToolTips = True
-        Me.ToolBar3.Size = New System.Drawing.Size(160, 28)
-        Me.ToolBar3.TabIndex = 0
-        Me.ToolBar3.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
+        Me.tlbFavourites.ImageList = Me.ImageList1
+        Me.tlbFavourites.Location = New System.Drawing.Point(0, 0)
+        Me.tlbFavourites.Name = "tlbFavourites"
+        Me.help.SetShowHelp(Me.tlbFavourites, True)
+        Me.tlbFavourites.ShowToolTips = True
+        Me.tlbFavourites.Size = New System.Drawing.Size(160, 28)
+        Me.tlbFavourites.TabIndex = 0
+        Me.tlbFavourites.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         '
-        'ToolBarButton8
+        'tlbFavouritesAdd
         '
-        Me.ToolBarButton8.ImageIndex = 15
-        Me.ToolBarButton8.Tag = "Add"
-        Me.ToolBarButton8.Text = "Add"
-        Me.ToolBarButton8.ToolTipText = "Add a favorite"
+        Me.tlbFavouritesAdd.ImageIndex = 15
+        Me.tlbFavouritesAdd.Tag = "Add"
+        Me.tlbFavouritesAdd.Text = "Add"
+        Me.tlbFavouritesAdd.ToolTipText = "Add a favorite"
         '
-        'ToolBarButton9
+        'tlbFavouritesOrganize
         '
-        Me.ToolBarButton9.ImageIndex = 17
-        Me.ToolBarButton9.Tag = "Manage"
-        Me.ToolBarButton9.Text = "Organize"
-        Me.ToolBarButton9.ToolTipText = "Organize Favorites"
+        Me.tlbFavouritesOrganize.ImageIndex = 17
+        Me.tlbFavouritesOrganize.Tag = "Manage"
+        Me.tlbFavouritesOrganize.Text = "Organize"
+        Me.tlbFavouritesOrganize.ToolTipText = "Organize Favorites"
         '
-        'ToolBarButton10
+        'tlbFavouritesSeparator
         '
-        Me.ToolBarButton10.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        Me.tlbFavouritesSeparator.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         '
-        'ToolBarButton11
+        'tlbFavouritesClose
         '
-        Me.ToolBarButton11.ImageIndex = 5
-        Me.ToolBarButton11.Tag = "Close"
-        Me.ToolBarButton11.ToolTipText = "Close Sidebar"
+        Me.tlbFavouritesClose.ImageIndex = 5
+        Me.tlbFavouritesClose.Tag = "Close"
+        Me.tlbFavouritesClose.ToolTipText = "Close Sidebar"
         '
         'nti
         '

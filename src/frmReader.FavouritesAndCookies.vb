@@ -229,7 +229,7 @@ Partial Public Class frmReader
         End If
     End Sub
 
-    Private Sub ToolBar3_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar3.ButtonClick
+    Private Sub tlbFavourites_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbFavourites.ButtonClick
         ' favourites processing
         Select Case e.Button.Tag
             ' button is partof favorites

@@ -120,7 +120,7 @@ Partial Public Class frmReader
     Friend WithEvents mnuFavourites As System.Windows.Forms.MenuItem
     Friend WithEvents mnuTools As System.Windows.Forms.MenuItem
     Friend WithEvents mnuToolsUpdate As System.Windows.Forms.MenuItem
-    Friend WithEvents ToolBarButton11 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tlbFavouritesClose As System.Windows.Forms.ToolBarButton
     Friend WithEvents mnuToolsInternetSet As System.Windows.Forms.MenuItem
     Friend WithEvents mnuToolsMailSet As System.Windows.Forms.MenuItem
     Friend WithEvents nti As System.Windows.Forms.NotifyIcon
@@ -133,7 +133,7 @@ Partial Public Class frmReader
     Friend WithEvents mnuHelpTipOfDay As System.Windows.Forms.MenuItem
     Friend WithEvents mnuHelpSendFeedback As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
-    Friend WithEvents ToolBarButton10 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tlbFavouritesSeparator As System.Windows.Forms.ToolBarButton
     Friend WithEvents mnuHelpContactTALLANIX As System.Windows.Forms.MenuItem
     Friend WithEvents mnuHelpAbout As System.Windows.Forms.MenuItem
     Friend WithEvents tlbTopTALLANIX As System.Windows.Forms.ToolBarButton
@@ -146,7 +146,7 @@ Partial Public Class frmReader
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents sbStatus As System.Windows.Forms.StatusBarPanel
     Friend WithEvents sbPBar As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents ToolBarButton9 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tlbFavouritesOrganize As System.Windows.Forms.ToolBarButton
     Friend WithEvents sbSecure As System.Windows.Forms.StatusBarPanel
     Friend WithEvents sts As System.Windows.Forms.StatusBar
     Friend WithEvents sbVS As System.Windows.Forms.StatusBarPanel
@@ -158,8 +158,8 @@ Partial Public Class frmReader
     Friend WithEvents tlbLeftBack As System.Windows.Forms.ToolBarButton
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents tvCookies As System.Windows.Forms.TreeView
-    Friend WithEvents ToolBar3 As System.Windows.Forms.ToolBar
-    Friend WithEvents ToolBarButton8 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tlbFavourites As System.Windows.Forms.ToolBar
+    Friend WithEvents tlbFavouritesAdd As System.Windows.Forms.ToolBarButton
 #End Region
 
     ''' <summary>
