@@ -95,10 +95,10 @@ Partial Public Class frmReader
         Me.sbSecure = New System.Windows.Forms.StatusBarPanel
         Me.sbPBar = New System.Windows.Forms.StatusBarPanel
         Me.PanelLeft = New System.Windows.Forms.Panel
-        Me.TabControl1 = New System.Windows.Forms.TabControl
-        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.tabSidebar = New System.Windows.Forms.TabControl
+        Me.tabFavorites = New System.Windows.Forms.TabPage
         Me.tvFavorites = New System.Windows.Forms.TreeView
-        Me.TabPage2 = New System.Windows.Forms.TabPage
+        Me.tabCookies = New System.Windows.Forms.TabPage
         Me.tvCookies = New System.Windows.Forms.TreeView
         Me.tlbFavourites = New System.Windows.Forms.ToolBar
         Me.tlbFavouritesAdd = New System.Windows.Forms.ToolBarButton
@@ -116,9 +116,9 @@ Partial Public Class frmReader
         CType(Me.sbSecure, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.sbPBar, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.PanelLeft.SuspendLayout()
-        Me.TabControl1.SuspendLayout()
-        Me.TabPage1.SuspendLayout()
-        Me.TabPage2.SuspendLayout()
+        Me.tabSidebar.SuspendLayout()
+        Me.tabFavorites.SuspendLayout()
+        Me.tabCookies.SuspendLayout()
         Me.SuspendLayout()
         '
         'MainMenu1
@@ -619,7 +619,7 @@ Partial Public Class frmReader
         '
         'PanelLeft
         '
-        Me.PanelLeft.Controls.Add(Me.TabControl1)
+        Me.PanelLeft.Controls.Add(Me.tabSidebar)
         Me.PanelLeft.Controls.Add(Me.tlbFavourites)
         Me.PanelLeft.Dock = System.Windows.Forms.DockStyle.Left
         Me.help.SetHelpString(Me.PanelLeft, "Favourites/Cookies Panel: Displays options for your favourite web pages and cook" & _
@@ -630,29 +630,29 @@ Partial Public Class frmReader
         Me.PanelLeft.Size = New System.Drawing.Size(160, 471)
         Me.PanelLeft.TabIndex = 25
         '
-        'TabControl1
+        'tabSidebar
         '
-        Me.TabControl1.Controls.Add(Me.TabPage1)
-        Me.TabControl1.Controls.Add(Me.TabPage2)
-        Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TabControl1.Font = New System.Drawing.Font("Garamond", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TabControl1.Location = New System.Drawing.Point(0, 28)
-        Me.TabControl1.Name = "TabControl1"
-        Me.TabControl1.SelectedIndex = 0
-        Me.TabControl1.Size = New System.Drawing.Size(160, 443)
-        Me.TabControl1.TabIndex = 1
+        Me.tabSidebar.Controls.Add(Me.tabFavorites)
+        Me.tabSidebar.Controls.Add(Me.tabCookies)
+        Me.tabSidebar.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabSidebar.Font = New System.Drawing.Font("Garamond", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tabSidebar.Location = New System.Drawing.Point(0, 28)
+        Me.tabSidebar.Name = "tabSidebar"
+        Me.tabSidebar.SelectedIndex = 0
+        Me.tabSidebar.Size = New System.Drawing.Size(160, 443)
+        Me.tabSidebar.TabIndex = 1
         '
-        'TabPage1
+        'tabFavorites
         '
-        Me.TabPage1.BackColor = System.Drawing.Color.LightYellow
-        Me.TabPage1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.TabPage1.Controls.Add(Me.tvFavorites)
-        Me.TabPage1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(152, Byte), Integer), CType(CType(58, Byte), Integer), CType(CType(61, Byte), Integer))
-        Me.TabPage1.Location = New System.Drawing.Point(4, 23)
-        Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Size = New System.Drawing.Size(152, 416)
-        Me.TabPage1.TabIndex = 0
-        Me.TabPage1.Text = "Favorites"
+        Me.tabFavorites.BackColor = System.Drawing.Color.LightYellow
+        Me.tabFavorites.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.tabFavorites.Controls.Add(Me.tvFavorites)
+        Me.tabFavorites.ForeColor = System.Drawing.Color.FromArgb(CType(CType(152, Byte), Integer), CType(CType(58, Byte), Integer), CType(CType(61, Byte), Integer))
+        Me.tabFavorites.Location = New System.Drawing.Point(4, 23)
+        Me.tabFavorites.Name = "tabFavorites"
+        Me.tabFavorites.Size = New System.Drawing.Size(152, 416)
+        Me.tabFavorites.TabIndex = 0
+        Me.tabFavorites.Text = "Favorites"
         '
         'tvFavorites
         '
@@ -672,18 +672,18 @@ Partial Public Class frmReader
         Me.tvFavorites.Size = New System.Drawing.Size(150, 414)
         Me.tvFavorites.TabIndex = 0
         '
-        'TabPage2
+        'tabCookies
         '
-        Me.TabPage2.BackColor = System.Drawing.Color.LightYellow
-        Me.TabPage2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.TabPage2.Controls.Add(Me.tvCookies)
-        Me.TabPage2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(152, Byte), Integer), CType(CType(58, Byte), Integer), CType(CType(61, Byte), Integer))
-        Me.TabPage2.Location = New System.Drawing.Point(4, 23)
-        Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.Size = New System.Drawing.Size(152, 416)
-        Me.TabPage2.TabIndex = 1
-        Me.TabPage2.Text = "Cookies"
-        Me.TabPage2.Visible = False
+        Me.tabCookies.BackColor = System.Drawing.Color.LightYellow
+        Me.tabCookies.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.tabCookies.Controls.Add(Me.tvCookies)
+        Me.tabCookies.ForeColor = System.Drawing.Color.FromArgb(CType(CType(152, Byte), Integer), CType(CType(58, Byte), Integer), CType(CType(61, Byte), Integer))
+        Me.tabCookies.Location = New System.Drawing.Point(4, 23)
+        Me.tabCookies.Name = "tabCookies"
+        Me.tabCookies.Size = New System.Drawing.Size(152, 416)
+        Me.tabCookies.TabIndex = 1
+        Me.tabCookies.Text = "Cookies"
+        Me.tabCookies.Visible = False
         '
         'tvCookies
         '
@@ -783,9 +783,9 @@ Partial Public Class frmReader
         CType(Me.sbSecure, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.sbPBar, System.ComponentModel.ISupportInitialize).EndInit()
         Me.PanelLeft.ResumeLayout(False)
-        Me.TabControl1.ResumeLayout(False)
-        Me.TabPage1.ResumeLayout(False)
-        Me.TabPage2.ResumeLayout(False)
+        Me.tabSidebar.ResumeLayout(False)
+        Me.tabFavorites.ResumeLayout(False)
+        Me.tabCookies.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub

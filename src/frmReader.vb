@@ -152,11 +152,11 @@ Partial Public Class frmReader
     Friend WithEvents sbVS As System.Windows.Forms.StatusBarPanel
     Friend WithEvents PanelLeft As System.Windows.Forms.Panel
     Friend WithEvents ntiCookie As System.Windows.Forms.NotifyIcon
-    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
-    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents tabSidebar As System.Windows.Forms.TabControl
+    Friend WithEvents tabFavorites As System.Windows.Forms.TabPage
     Friend WithEvents tvFavorites As System.Windows.Forms.TreeView
     Friend WithEvents tlbLeftBack As System.Windows.Forms.ToolBarButton
-    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents tabCookies As System.Windows.Forms.TabPage
     Friend WithEvents tvCookies As System.Windows.Forms.TreeView
     Friend WithEvents tlbFavourites As System.Windows.Forms.ToolBar
     Friend WithEvents tlbFavouritesAdd As System.Windows.Forms.ToolBarButton

@@ -164,7 +164,7 @@ Public Class ReaderTests
 
         ' A shortcut with a section before its URL line, and a secure address.
         File.WriteAllText(Path.Combine(Favorites, "Secure.url"), "[{000214A0-0000-0000-C000-000000000046}]" & vbCrLf & "Prop3=19,2" & vbCrLf & "[InternetShortcut]" & vbCrLf & "URL=https://shop.vendor.example/" & vbCrLf)
-        Raise(reader.TabControl1, "OnClick", EventArgs.Empty)
+        Raise(reader.tabSidebar, "OnClick", EventArgs.Empty)
         Dim opened As String = Nothing
         AddHandler reader.brw.BeforeNavigate2, Sub(sender, e) If opened Is Nothing Then opened = e.uRL
         reader.tvFavorites.SelectedNode = reader.tvFavorites.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(node) node.Text = "Secure")
@@ -172,7 +172,7 @@ Public Class ReaderTests
         Assert.Equal("https://shop.vendor.example/", opened)
 
         reader.mnuFavouritesCookies.PerformClick()
-        Assert.Same(reader.TabPage2, reader.TabControl1.SelectedTab)
+        Assert.Same(reader.tabCookies, reader.tabSidebar.SelectedTab)
     End Sub
 
     <Fact>
