@@ -357,37 +357,37 @@ Partial Public Class frmReader
             ' leave the panel unchanged.
             Select Case e.secureLockIcon
                 Case 0
-                    bmpImage = New Bitmap(ImageList1.Images(8))
+                    bmpImage = New Bitmap(imlSmallIcons.Images(8))
                     bmpIcon = Icon.FromHandle(bmpImage.GetHicon)
                     Me.sts.Panels(3).Icon = bmpIcon
                     Me.sts.Panels(3).ToolTipText = "Insecure"
                 Case 1
-                    bmpImage = New Bitmap(ImageList1.Images(13))
+                    bmpImage = New Bitmap(imlSmallIcons.Images(13))
                     bmpIcon = Icon.FromHandle(bmpImage.GetHicon)
                     Me.sts.Panels(3).Icon = bmpIcon
                     Me.sts.Panels(3).ToolTipText = "Mixed Security Level"
                 Case 2
-                    bmpImage = New Bitmap(ImageList1.Images(14))
+                    bmpImage = New Bitmap(imlSmallIcons.Images(14))
                     bmpIcon = Icon.FromHandle(bmpImage.GetHicon)
                     Me.sts.Panels(3).Icon = bmpIcon
                     Me.sts.Panels(3).ToolTipText = "Unknown Security Level"
                 Case 3
-                    bmpImage = New Bitmap(ImageList1.Images(9))
+                    bmpImage = New Bitmap(imlSmallIcons.Images(9))
                     bmpIcon = Icon.FromHandle(bmpImage.GetHicon)
                     Me.sts.Panels(3).Icon = bmpIcon
                     Me.sts.Panels(3).ToolTipText = "40 Bit Security Level"
                 Case 4
-                    bmpImage = New Bitmap(ImageList1.Images(9))
+                    bmpImage = New Bitmap(imlSmallIcons.Images(9))
                     bmpIcon = Icon.FromHandle(bmpImage.GetHicon)
                     Me.sts.Panels(3).Icon = bmpIcon
                     Me.sts.Panels(3).ToolTipText = "56 Bit Security Level"
                 Case 5
-                    bmpImage = New Bitmap(ImageList1.Images(9))
+                    bmpImage = New Bitmap(imlSmallIcons.Images(9))
                     bmpIcon = Icon.FromHandle(bmpImage.GetHicon)
                     Me.sts.Panels(3).Icon = bmpIcon
                     Me.sts.Panels(3).ToolTipText = "Fortezza Security Level"
                 Case 6
-                    bmpImage = New Bitmap(ImageList1.Images(9))
+                    bmpImage = New Bitmap(imlSmallIcons.Images(9))
                     bmpIcon = Icon.FromHandle(bmpImage.GetHicon)
                     Me.sts.Panels(3).Icon = bmpIcon
                     Me.sts.Panels(3).ToolTipText = "128 Bit Security Level"

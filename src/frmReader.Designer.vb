@@ -87,7 +87,7 @@ Partial Public Class frmReader
         Me.tlbLeftRefreshStop = New System.Windows.Forms.ToolBarButton
         Me.tlbLeftStop = New System.Windows.Forms.ToolBarButton
         Me.pgrStatus = New System.Windows.Forms.ProgressBar
-        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.imlSmallIcons = New System.Windows.Forms.ImageList(Me.components)
         Me.sts = New System.Windows.Forms.StatusBar
         Me.sbStatus = New System.Windows.Forms.StatusBarPanel
         Me.sbFind = New System.Windows.Forms.StatusBarPanel
@@ -560,12 +560,12 @@ Partial Public Class frmReader
         Me.pgrStatus.Size = New System.Drawing.Size(232, 8)
         Me.pgrStatus.TabIndex = 8
         '
-        'ImageList1
+        'imlSmallIcons
         '
-        Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
-        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
-        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlSmallIcons.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.imlSmallIcons.ImageSize = New System.Drawing.Size(16, 16)
+        Me.imlSmallIcons.ImageStream = CType(resources.GetObject("imlSmallIcons.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlSmallIcons.TransparentColor = System.Drawing.Color.Transparent
         '
         'sts
         '
@@ -663,7 +663,7 @@ Partial Public Class frmReader
         Me.help.SetHelpString(Me.tvFavorites, "Favourites Pane: Shows your favourite web pages")
         Me.tvFavorites.HotTracking = True
         Me.tvFavorites.ImageIndex = 10
-        Me.tvFavorites.ImageList = Me.ImageList1
+        Me.tvFavorites.ImageList = Me.imlSmallIcons
         Me.tvFavorites.Location = New System.Drawing.Point(0, 0)
         Me.tvFavorites.Name = "tvFavorites"
         Me.tvFavorites.Nodes.AddRange(New System.Windows.Forms.TreeNode() {New System.Windows.Forms.TreeNode("Favorites", 10, 10)})
@@ -692,7 +692,7 @@ Partial Public Class frmReader
         Me.tvCookies.ForeColor = System.Drawing.Color.FromArgb(CType(CType(152, Byte), Integer), CType(CType(58, Byte), Integer), CType(CType(61, Byte), Integer))
         Me.help.SetHelpString(Me.tvCookies, "Cookies Pane: Shows all the cookies saved on your computer")
         Me.tvCookies.ImageIndex = 20
-        Me.tvCookies.ImageList = Me.ImageList1
+        Me.tvCookies.ImageList = Me.imlSmallIcons
         Me.tvCookies.Location = New System.Drawing.Point(0, 0)
         Me.tvCookies.Name = "tvCookies"
         Me.tvCookies.SelectedImageIndex = 20
@@ -707,7 +707,7 @@ Partial Public Class frmReader
         Me.tlbFavourites.DropDownArrows = True
         Me.help.SetHelpString(Me.tlbFavourites, "Favourites Toolbar: Displays options for adding and organising your favourite web" & _
                 " pages, and closing the favourites/cookies pane")
-        Me.tlbFavourites.ImageList = Me.ImageList1
+        Me.tlbFavourites.ImageList = Me.imlSmallIcons
         Me.tlbFavourites.Location = New System.Drawing.Point(0, 0)
         Me.tlbFavourites.Name = "tlbFavourites"
         Me.help.SetShowHelp(Me.tlbFavourites, True)

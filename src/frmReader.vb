@@ -143,7 +143,7 @@ Partial Public Class frmReader
     Friend WithEvents tlbTopSeperator As System.Windows.Forms.ToolBarButton
     Friend WithEvents tlbLeftStop As System.Windows.Forms.ToolBarButton
     Friend WithEvents pgrStatus As System.Windows.Forms.ProgressBar
-    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents imlSmallIcons As System.Windows.Forms.ImageList
     Friend WithEvents sbStatus As System.Windows.Forms.StatusBarPanel
     Friend WithEvents sbPBar As System.Windows.Forms.StatusBarPanel
     Friend WithEvents tlbFavouritesOrganize As System.Windows.Forms.ToolBarButton
