@@ -178,10 +178,10 @@ Partial Public Class frmReader
             If MsgBox("Do you wish to open a new window at: " & vbCr & navigatingTo & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "New Window - Ayurveda Exlorer") = MsgBoxResult.Yes Then
 
                 'the uRL is not returned in a tidy way by brw.BeforeNavigate2 so must be cleaned up
-                If navigatingTo.IndexOf(Chr(34)) > -1 Then
+                If navigatingTo.IndexOf(ControlChars.Quote) > -1 Then
                     ' Both quote forms are searched, and double quotes are checked first. A URL
                     ' that has both uses the double-quote branch.
-                    navigatingTo = navigatingTo.Substring(navigatingTo.IndexOf(Chr(34)) + 1, navigatingTo.IndexOf(Chr(34), navigatingTo.IndexOf(Chr(34)) + 1) - navigatingTo.IndexOf(Chr(34)) - 1)
+                    navigatingTo = navigatingTo.Substring(navigatingTo.IndexOf(ControlChars.Quote) + 1, navigatingTo.IndexOf(ControlChars.Quote, navigatingTo.IndexOf(ControlChars.Quote) + 1) - navigatingTo.IndexOf(ControlChars.Quote) - 1)
                 ElseIf navigatingTo.IndexOf("'") > -1 Then
                     navigatingTo = navigatingTo.Substring(navigatingTo.IndexOf("'") + 1, navigatingTo.IndexOf("'", navigatingTo.IndexOf("'") + 1) - navigatingTo.IndexOf("'") - 1)
                 End If

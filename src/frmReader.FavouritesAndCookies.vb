@@ -315,13 +315,12 @@ Partial Public Class frmReader
             Dim bcText As String = ""
             Dim c As String
             For Each c In badCookieTitles
-                ' Each title is followed by Chr(13), e.g. {"a","b"} gives "a" & Chr(13) & "b" &
-                ' Chr(13).
-                bcText = bcText & c & Chr(13)
+                ' Each title is followed by vbCr, e.g. {"a","b"} gives "a" & vbCr & "b" & vbCr.
+                bcText = bcText & c & vbCr
             Next
-            ' The balloon is skipped only when the titles join to a lone Chr(13), that is, a
+            ' The balloon is skipped only when the titles join to a lone vbCr, that is, a
             ' single empty title.
-            If bcText <> Chr(13) Then
+            If bcText <> vbCr Then
                 ntiCookie.Visible = True
                 Balloon.NotifyBalloon( _
                     ntiCookie, _
@@ -532,9 +531,9 @@ Partial Public Class frmReader
         ' file.
         Dim tX As String = GetFile("C:\VendorApp\AE\cfg\log.mapae", "")
         ' The separator is added only when the log already has text, so the file never starts with
-        ' Chr(13).
+        ' vbCr.
         If tX <> "" Then
-            tX = tX & Chr(13) & Now.ToString & " Main_Browser_Navigate_Complete " & brw.LocationName & " " & brw.LocationURL
+            tX = tX & vbCr & Now.ToString & " Main_Browser_Navigate_Complete " & brw.LocationName & " " & brw.LocationURL
         Else
             tX = Now.ToString & " Main_Browser_Navigate_Complete " & brw.LocationName & " " & brw.LocationURL
         End If
